@@ -1,0 +1,98 @@
+/*
+ * Stand-in for Windows' user32.dll, for running the calculator under Mono on an X display.
+ * Only the two functions that Calculator declares are here, working on the display that DISPLAY
+ * names. Built into libuser32.so, which Mono finds through LD_LIBRARY_PATH.
+ */
+#include <X11/Xlib.h>
+#include <X11/keysym.h>
+
+static Display *display;
+
+static Display *open_display(void)
+{
+    if (!display)
+        display = XOpenDisplay(NULL);
+    return display;
+}
+
+/* The X key symbols that stand for one Windows virtual-key code; none for an unknown code. */
+static int keysyms_for(long vKey, KeySym *syms)
+{
+    if (vKey >= '0' && vKey <= '9') { syms[0] = XK_0 + (vKey - '0'); return 1; }
+    if (vKey >= 'A' && vKey <= 'Z') { syms[0] = XK_a + (vKey - 'A'); return 1; }
+    switch (vKey) {
+    case 0x08: syms[0] = XK_BackSpace; return 1;
+    case 0x0D: syms[0] = XK_Return; syms[1] = XK_KP_Enter; return 2;
+    case 0x10: syms[0] = XK_Shift_L; syms[1] = XK_Shift_R; return 2;
+    case 0x6A: syms[0] = XK_KP_Multiply; return 1;
+    case 0x6B: syms[0] = XK_KP_Add; return 1;
+    case 0x6D: syms[0] = XK_KP_Subtract; return 1;
+    case 0x6E: syms[0] = XK_KP_Decimal; return 1;
+    case 0x6F: syms[0] = XK_KP_Divide; return 1;
+    case 187: syms[0] = XK_equal; return 1;
+    case 189: syms[0] = XK_minus; return 1;
+    case 190: syms[0] = XK_period; return 1;
+    case 191: syms[0] = XK_slash; return 1;
+    }
+    return 0;
+}
+
+/* 0x8000 while a key with that virtual-key code is held down, else 0. */
+int GetAsyncKeyState(long vKey)
+{
+    Display *dpy = open_display();
+    KeySym syms[2];
+    char keys[32];
+    int i, count = keysyms_for(vKey, syms);
+
+    if (!dpy || count == 0)
+        return 0;
+    XQueryKeymap(dpy, keys);
+    for (i = 0; i < count; i++) {
+        KeyCode code = XKeysymToKeycode(dpy, syms[i]);
+        if (code && (keys[code / 8] & (1 << (code % 8))))
+            return 0x8000;
+    }
+    return 0;
+}
+
+/*
+ * The window that has the keyboard focus, as Mono's Form.Handle names it: the client window, the
+ * only child of the top-level window. With the focus at PointerRoot (no window manager), the
+ * top-level window under the mouse pointer counts.
+ */
+void *GetForegroundWindow(void)
+{
+    Display *dpy = open_display();
+    Window focus, root, parent, child, *children;
+    unsigned int count;
+    int revert, x, y;
+    unsigned int mask;
+
+    if (!dpy)
+        return 0;
+    XGetInputFocus(dpy, &focus, &revert);
+    root = DefaultRootWindow(dpy);
+    if (focus == PointerRoot || focus == None) {
+        if (!XQueryPointer(dpy, root, &root, &focus, &x, &y, &x, &y, &mask) || focus == None)
+            return 0;
+    }
+    /* Up to the top-level window, the one whose parent is the root. */
+    while (focus != root && XQueryTree(dpy, focus, &root, &parent, &children, &count)) {
+        if (children)
+            XFree(children);
+        if (parent == root)
+            break;
+        focus = parent;
+    }
+    if (focus != root && XQueryTree(dpy, focus, &root, &parent, &children, &count)) {
+        if (count > 0)
+            child = children[0];
+        else
+            child = focus;
+        if (children)
+            XFree(children);
+        return (void *)child;
+    }
+    return (void *)focus;
+}
