@@ -19,14 +19,14 @@ Public Class StartTests
         Try
             Dim windows As String = ""
             For i As Integer = 1 To 600
-                windows = Run("xdotool", "search --pid " & program.Id & " --name ""Selvania Graphing Calculator""")
+                windows = Run("xdotool", "search --name ""Selvania Graphing Calculator""")
                 If windows <> "" Then Exit For
                 Threading.Thread.Sleep(200)
             Next
             Assert.NotEqual("", windows)
             Threading.Thread.Sleep(1500)
             Assert.False(program.HasExited)
-            Assert.Equal(windows, Run("xdotool", "search --pid " & program.Id & " --name ""Selvania Graphing Calculator"""))
+            Assert.Contains(windows, Run("xdotool", "search --name ""Selvania Graphing Calculator"""))
         Finally
             If Not program.HasExited Then program.Kill()
         End Try

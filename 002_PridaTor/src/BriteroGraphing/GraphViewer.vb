@@ -89,7 +89,7 @@ Namespace BriteroGraphing
         ''' Puts the point (0,0) at the middle of the view, keeping the ranges.
         ''' </summary>
         Public Sub Center()
-            Pan(-(XMin + XMax) / 2, -(YMin + YMax) / 2)
+            Pan((XMin + XMax) / 2, (YMin + YMax) / 2)
         End Sub
 
         Public Function GetFormImage() As Bitmap
@@ -97,13 +97,13 @@ Namespace BriteroGraphing
         End Function
 
         ''' <summary>
-        ''' Shifts the window by dx and dy, then redraws and shows the plot.
+        ''' Moves the plot by dx and dy (the window the other way), then redraws and shows it.
         ''' </summary>
         Private Sub Pan(ByVal dx As Double, ByVal dy As Double)
-            XMin += dx
-            XMax += dx
-            YMin += dy
-            YMax += dy
+            XMin -= dx
+            XMax -= dx
+            YMin -= dy
+            YMax -= dy
             Graph(Radians)
             Me.Refresh()
         End Sub

@@ -17,6 +17,7 @@ Namespace BriteroGraphing
                 lblLine.Location = New Point(0, i * 13)
                 lblLine.Size = New Size(30, 13)
                 txtLines(i) = New TextBox
+                txtLines(i).AutoSize = False
                 txtLines(i).BorderStyle = BorderStyle.None
                 txtLines(i).BackColor = Color.GreenYellow
                 txtLines(i).Location = New Point(30, i * 13)
