@@ -215,12 +215,14 @@ Public Class BriteroMath
         Dim Number2 As String = ""
         If rawinput.Length <> 0 Then
             Operator_ = rawinput.IndexOf("^")
-            ' The left operand runs back to the first character that is neither a digit nor ".".
-            ' The right operand may begin with one "-" directly after the operator. In "2*3^2" the
-            ' operands are "3" and "2", and the string becomes "2*9".
+            ' The left operand runs back to the first character that is neither a digit nor ".",
+            ' and takes a "-" that opens the expression or follows an operator as its sign. The right
+            ' operand may begin with one "-" directly after the operator. In "2*3^2" the operands are
+            ' "3" and "2", and the string becomes "2*9"; "-2^2" becomes "4".
             For i As Integer = rawinput.IndexOf("^") - 1 To 0 Step -1
                 If Not IsNumeric(rawinput.Chars(i)) AndAlso rawinput.Chars(i) <> "." Then
                     A = i + 1
+                    If rawinput.Chars(i) = "-" AndAlso (i = 0 OrElse Not IsNumeric(rawinput.Chars(i - 1))) Then A = i
                     Exit For
                 End If
             Next
@@ -250,10 +252,11 @@ Public Class BriteroMath
         If rawinput.Length <> 0 Then
             Operator_ = rawinput.IndexOf("*")
             For i As Integer = rawinput.IndexOf("*") - 1 To 0 Step -1
-                ' The left scan also accepts "-", so in "-2*3" the left operand is "-2" and the
-                ' result is "-6".
-                If Not IsNumeric(rawinput.Chars(i)) AndAlso Not rawinput.Chars(i) = "." And Not rawinput.Chars(i) = "-" Then
+                ' A "-" that opens the expression or follows an operator is the sign of the left
+                ' operand, so in "-2*3" it is "-2"; after a digit it is a subtraction.
+                If Not IsNumeric(rawinput.Chars(i)) AndAlso rawinput.Chars(i) <> "." Then
                     A = i + 1
+                    If rawinput.Chars(i) = "-" AndAlso (i = 0 OrElse Not IsNumeric(rawinput.Chars(i - 1))) Then A = i
                     Exit For
                 End If
             Next
@@ -310,8 +313,9 @@ Public Class BriteroMath
         If rawinput.Length <> 0 Then
             Operator_ = rawinput.IndexOf("+")
             For i As Integer = rawinput.IndexOf("+") - 1 To 0 Step -1
-                If Not IsNumeric(rawinput.Chars(i)) AndAlso Not rawinput.Chars(i) = "." And Not rawinput.Chars(i) = "-" Then
+                If Not IsNumeric(rawinput.Chars(i)) AndAlso rawinput.Chars(i) <> "." Then
                     A = i + 1
+                    If rawinput.Chars(i) = "-" Then A = i
                     Exit For
                 End If
             Next
@@ -325,7 +329,11 @@ Public Class BriteroMath
             Number1 = rawinput.Substring(A, Operator_ - A)
             Number2 = rawinput.Substring(Operator_ + 1, AB - Operator_ - 1)
             Dim OriginalString As String = input.Substring(A, AB - A)
-            input = input.Replace(OriginalString, Add(CDbl(Number1), CDbl(Number2)))
+            Dim Answer As String = Add(CDbl(Number1), CDbl(Number2))
+            ' The left operand takes the "-" of a subtraction before it, so a sum that is not
+            ' negative keeps a "+" to stay apart from the digit there: "1-2+3" becomes "1+1".
+            If Not Answer.StartsWith("-") Then Answer = "+" & Answer
+            input = input.Replace(OriginalString, Answer)
         End If
         Return input
     End Function
@@ -404,8 +412,8 @@ Public Class BriteroMath
         ' A doubled minus left by substitution becomes addition, so "5--2" becomes "5+2".
         input = input.Replace("--", "+")
         input = input.Replace("++", "+")
-        input = input.Replace("-+", "+")
-        input = input.Replace("+-", "+")
+        input = input.Replace("-+", "-")
+        input = input.Replace("+-", "-")
         input = input.Replace("*+", "*")
         input = input.Replace("/+", "/")
         ' A leading "+" left by collapsing is dropped. For example, "--3" becomes "+3" and then
