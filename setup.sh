@@ -1,7 +1,7 @@
 # Sourced by start.sh and test.sh: installs what this machine lacks, builds the user32 stand-in,
 # starts CUPS with a PDF printer and, where no display is set, an Xvfb display.
 here="$(cd "$(dirname "${BASH_SOURCE[0]}")" && pwd)"
-packages="mono-complete xvfb xdotool x11-utils gcc libx11-dev cups printer-driver-cups-pdf poppler-utils"
+packages="mono-complete xvfb xdotool x11-utils openbox gcc libx11-dev cups printer-driver-cups-pdf poppler-utils"
 if ! dpkg -s $packages >/dev/null 2>&1; then
   apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq $packages >/dev/null || exit 1
 fi

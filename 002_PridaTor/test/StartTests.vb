@@ -34,15 +34,4 @@ Public Class StartTests
         Assert.Contains("name=""DOC""", values)
     End Sub
 
-    Private Function Run(ByVal command As String, ByVal arguments As String) As String
-        Dim info As New ProcessStartInfo(command, arguments)
-        info.UseShellExecute = False
-        info.RedirectStandardOutput = True
-        Using child As Process = Process.Start(info)
-            Dim output As String = child.StandardOutput.ReadToEnd()
-            child.WaitForExit()
-            Return output.Trim()
-        End Using
-    End Function
-
 End Class

@@ -56,18 +56,50 @@ int GetAsyncKeyState(long vKey)
     return 0;
 }
 
+static int has_wm_state(Display *dpy, Window w)
+{
+    Atom type;
+    int format;
+    unsigned long count, after;
+    unsigned char *data = NULL;
+
+    if (XGetWindowProperty(dpy, w, XInternAtom(dpy, "WM_STATE", False), 0, 0, False,
+                           AnyPropertyType, &type, &format, &count, &after, &data) != Success)
+        return 0;
+    if (data)
+        XFree(data);
+    return type != None;
+}
+
+/* The window below w (or w itself) that a window manager has marked with WM_STATE; None if none. */
+static Window managed_below(Display *dpy, Window w)
+{
+    Window root, parent, *children, found = None;
+    unsigned int count, i;
+
+    if (has_wm_state(dpy, w))
+        return w;
+    if (!XQueryTree(dpy, w, &root, &parent, &children, &count))
+        return None;
+    for (i = 0; i < count && found == None; i++)
+        found = managed_below(dpy, children[i]);
+    if (children)
+        XFree(children);
+    return found;
+}
+
 /*
  * The window that has the keyboard focus, as Mono's Form.Handle names it: the client window, the
- * only child of the top-level window. With the focus at PointerRoot (no window manager), the
- * top-level window under the mouse pointer counts.
+ * only child of the program's top-level window. The top-level window is the one a window manager
+ * marked with WM_STATE, or with no window manager the child of the root. With the focus at
+ * PointerRoot (no window manager), the top-level window under the mouse pointer counts.
  */
 void *GetForegroundWindow(void)
 {
     Display *dpy = open_display();
-    Window focus, root, parent, child, *children;
-    unsigned int count;
+    Window focus, root, parent, top, *children;
+    unsigned int count, mask;
     int revert, x, y;
-    unsigned int mask;
 
     if (!dpy)
         return 0;
@@ -77,22 +109,22 @@ void *GetForegroundWindow(void)
         if (!XQueryPointer(dpy, root, &root, &focus, &x, &y, &x, &y, &mask) || focus == None)
             return 0;
     }
-    /* Up to the top-level window, the one whose parent is the root. */
-    while (focus != root && XQueryTree(dpy, focus, &root, &parent, &children, &count)) {
+    /* Up to the child of the root, stopping at a window that a window manager manages. */
+    while (focus != root && !has_wm_state(dpy, focus) && XQueryTree(dpy, focus, &root, &parent, &children, &count)) {
         if (children)
             XFree(children);
         if (parent == root)
             break;
         focus = parent;
     }
-    if (focus != root && XQueryTree(dpy, focus, &root, &parent, &children, &count)) {
-        if (count > 0)
-            child = children[0];
-        else
-            child = focus;
-        if (children)
-            XFree(children);
-        return (void *)child;
-    }
-    return (void *)focus;
+    top = managed_below(dpy, focus);
+    if (top == None)
+        top = focus;
+    if (top == root || !XQueryTree(dpy, top, &root, &parent, &children, &count))
+        return (void *)top;
+    if (count > 0)
+        top = children[0];
+    if (children)
+        XFree(children);
+    return (void *)top;
 }
