@@ -1192,7 +1192,6 @@ Public Class Calculator
    g = e.Graphics
    ' The graph is drawn at twice its size, just below the expression list, which starts at y = 20.
    g.DrawImage(EnlargeImage(GraphViewer1.GetFormImage, 2), printleft, StringSize.Height + 20)
-   g.Dispose()
 
    e.HasMorePages = False
   End If
