@@ -60,7 +60,7 @@ Public Class PrintTests
     ''' PDF it writes, line by line; each page's first line is the time it was printed.
     ''' </summary>
     Private Function PrintPages(ByVal calc As Calculator) As String()()
-        Dim folder As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim before() As String = If(Directory.Exists(folder), Directory.GetFiles(folder), New String() {})
         calc.PrintDocument1.Print()
         Dim pdf As String = Nothing
