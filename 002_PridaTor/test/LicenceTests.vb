@@ -17,6 +17,9 @@ Public Class LicenceTests
             Assert.True(Refused)
             Assert.True(StayedOpen)
             Assert.True(calc.IsDisposed)
+            ' Mono keeps a form closed during its Load in Application.OpenForms, where the next
+            ' tests' Timer1 would meet it.
+            GetType(FormCollection).GetMethod("Remove", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Application.OpenForms, New Object() {calc})
         End Using
     End Sub
 
