@@ -12,9 +12,8 @@ fi
 export LD_LIBRARY_PATH="$stub${LD_LIBRARY_PATH:+:$LD_LIBRARY_PATH}"
 lpstat -r 2>/dev/null | grep -q "is running" || cupsd
 for i in $(seq 50); do lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 0.2; done
-if ! lpstat -p PDF >/dev/null 2>&1; then
-  lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd && lpadmin -d PDF
-fi
+lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
+lpadmin -d PDF
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
   xdpyinfo >/dev/null 2>&1 || (Xvfb :99 -screen 0 1024x768x24 >/dev/null 2>&1 &)
