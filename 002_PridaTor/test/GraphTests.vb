@@ -17,10 +17,7 @@ Public Class GraphTests
     <Fact>
     Public Sub GraphPlotsEveryLineAndYxGoesBackToTheEditor()
         Using calc As Calculator = ShowCalculator()
-            Click(calc.cmdGraph)
-            calc.Yx1.txtLines(0).Text = "x^2"
-            calc.Yx1.txtLines(1).Text = "2*x+1"
-            Click(calc.cmdGraphDisplay)
+            Plot(calc, "x^2", "2*x+1")
             Assert.True(calc.GraphViewer1.Visible)
             Assert.False(calc.Yx1.Visible)
             Dim image As Bitmap = calc.GraphViewer1.GetFormImage()
@@ -40,9 +37,7 @@ Public Class GraphTests
     <Fact>
     Public Sub ArrowsMoveThePlotAndZoomRescalesAndCentresIt()
         Using calc As Calculator = ShowCalculator()
-            Click(calc.cmdGraph)
-            calc.Yx1.txtLines(0).Text = "2*x+1"
-            Click(calc.cmdGraphDisplay)
+            Plot(calc, "2*x+1")
             Click(calc.cmdRight)
             Assert.True(OnCurve(calc.GraphViewer1.GetFormImage(), 2, 1, -10, -10, 20))
             Assert.False(OnCurve(calc.GraphViewer1.GetFormImage(), 0, 1, -10, -10, 20))

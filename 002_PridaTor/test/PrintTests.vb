@@ -37,10 +37,7 @@ Public Class PrintTests
     <Fact>
     Public Sub PlotViewPrintsTheExpressionsAndThePlot()
         Using calc As Calculator = ShowCalculator()
-            Click(calc.cmdGraph)
-            calc.Yx1.txtLines(0).Text = "x^2"
-            calc.Yx1.txtLines(2).Text = "2*x+1"
-            Click(calc.cmdGraphDisplay)
+            Plot(calc, "x^2", "", "2*x+1")
             Dim pages()() As String = PrintPages(calc)
             Assert.Equal({"y=x^2", "y=2*x+1"}, pages.Single().Skip(1))
             Assert.Contains(" image ", Run("pdfimages", "-list """ & LastPdf & """"))

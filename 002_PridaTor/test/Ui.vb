@@ -42,6 +42,17 @@ Friend Module Ui
         Next
     End Sub
 
+    ''' <summary>
+    ''' Graph mode, the lines typed into the Y= editor from line 1 on, then the editor's Graph button.
+    ''' </summary>
+    Sub Plot(ByVal calc As Calculator, ByVal ParamArray lines() As String)
+        Click(calc.cmdGraph)
+        For i As Integer = 0 To lines.Length - 1
+            calc.Yx1.txtLines(i).Text = lines(i)
+        Next
+        Click(calc.cmdGraphDisplay)
+    End Sub
+
     Sub Tick(ByVal timer As Timer)
         GetType(Timer).GetMethod("OnTick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(timer, New Object() {EventArgs.Empty})
     End Sub
