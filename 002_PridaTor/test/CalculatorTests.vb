@@ -59,17 +59,21 @@ Public Class CalculatorTests
         Using calc As Calculator = ShowCalculator()
             calc.Timer1.Stop()
             Run("xdotool", "windowfocus --sync " & calc.Handle.ToString())
+            Tick(calc.Timer1)
             For Each keys As String In {"4", "shift+equal", "5", "Return", "shift+s", "BackSpace"}
-                Hold(calc, keys)
+                Tap(calc, keys)
             Next
             Assert.Equal("4+5=" & vbCrLf & "9" & vbCrLf & "sin", calc.txtDisplay.Text)
             Dim other As Process = Process.Start("xmessage", "other window")
             Try
                 Run("xdotool", "search --sync --class xmessage windowfocus --sync")
-                Hold(calc, "7")
+                Tap(calc, "7")
             Finally
                 other.Kill()
             End Try
+            Run("xdotool", "windowfocus --sync " & calc.Handle.ToString())
+            Threading.Thread.Sleep(400)
+            Tick(calc.Timer1)
             Assert.Equal("4+5=" & vbCrLf & "9" & vbCrLf & "sin", calc.txtDisplay.Text)
         End Using
     End Sub
@@ -94,10 +98,11 @@ Public Class CalculatorTests
         End Using
     End Sub
 
-    Private Sub Hold(ByVal calc As Calculator, ByVal keys As String)
-        Run("xdotool", "keydown " & keys)
+    ' A quick typist's tap: the key is down and up again before the tick that reads it.
+    Private Sub Tap(ByVal calc As Calculator, ByVal keys As String)
+        Run("xdotool", "keydown " & keys & " keyup " & keys)
+        Threading.Thread.Sleep(50)
         Tick(calc.Timer1)
-        Run("xdotool", "keyup " & keys)
     End Sub
 
 End Class

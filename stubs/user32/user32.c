@@ -5,13 +5,59 @@
  */
 #include <X11/Xlib.h>
 #include <X11/keysym.h>
+#include <X11/extensions/XInput2.h>
+#include <pthread.h>
+#include <time.h>
 
 static Display *display;
+static pthread_mutex_t presses_lock = PTHREAD_MUTEX_INITIALIZER;
+/* When each key code was last pressed (ms on the monotonic clock), until a call reads it; 0 if not. */
+static long pressed_at[256];
+
+static long now_ms(void)
+{
+    struct timespec now;
+
+    clock_gettime(CLOCK_MONOTONIC, &now);
+    return now.tv_sec * 1000L + now.tv_nsec / 1000000;
+}
+
+/* Notes every key press on the display, whatever window has the focus, on a connection of its own. */
+static void *watch_presses(void *watcher)
+{
+    XEvent event;
+
+    for (;;) {
+        XNextEvent(watcher, &event);
+        if (event.xcookie.type == GenericEvent && XGetEventData(watcher, &event.xcookie)) {
+            pthread_mutex_lock(&presses_lock);
+            pressed_at[((XIRawEvent *)event.xcookie.data)->detail & 255] = now_ms();
+            pthread_mutex_unlock(&presses_lock);
+            XFreeEventData(watcher, &event.xcookie);
+        }
+    }
+    return NULL;
+}
 
 static Display *open_display(void)
 {
-    if (!display)
-        display = XOpenDisplay(NULL);
+    Display *watcher;
+    unsigned char bits[XIMaskLen(XI_RawKeyPress)] = { 0 };
+    XIEventMask mask = { XIAllMasterDevices, sizeof bits, bits };
+    int major = 2, minor = 2;
+    pthread_t thread;
+
+    if (display)
+        return display;
+    display = XOpenDisplay(NULL);
+    /* Raw key presses reach the root window whatever has the focus, from XInput 2.1 on. */
+    watcher = XOpenDisplay(NULL);
+    if (watcher && XIQueryVersion(watcher, &major, &minor) == Success) {
+        XISetMask(bits, XI_RawKeyPress);
+        XISelectEvents(watcher, DefaultRootWindow(watcher), &mask, 1);
+        XSync(watcher, False);
+        pthread_create(&thread, NULL, watch_presses, watcher);
+    }
     return display;
 }
 
@@ -37,23 +83,32 @@ static int keysyms_for(long vKey, KeySym *syms)
     return 0;
 }
 
-/* 0x8000 while a key with that virtual-key code is held down, else 0. */
+/*
+ * For a key with that virtual-key code: 0x8000 while it is held down, and 1 if it was pressed since
+ * the previous call for that code. A press that no call read within 300 ms is forgotten.
+ */
 int GetAsyncKeyState(long vKey)
 {
     Display *dpy = open_display();
     KeySym syms[2];
     char keys[32];
-    int i, count = keysyms_for(vKey, syms);
+    int i, state = 0, count = keysyms_for(vKey, syms);
+    long now = now_ms();
 
     if (!dpy || count == 0)
         return 0;
     XQueryKeymap(dpy, keys);
+    pthread_mutex_lock(&presses_lock);
     for (i = 0; i < count; i++) {
         KeyCode code = XKeysymToKeycode(dpy, syms[i]);
         if (code && (keys[code / 8] & (1 << (code % 8))))
-            return 0x8000;
+            state |= 0x8000;
+        if (code && pressed_at[code] && now - pressed_at[code] <= 300)
+            state |= 1;
+        pressed_at[code] = 0;
     }
-    return 0;
+    pthread_mutex_unlock(&presses_lock);
+    return state;
 }
 
 static int has_wm_state(Display *dpy, Window w)
