@@ -16,6 +16,6 @@ lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -v cups-pdf:/ -E -P /usr/share/p
 lpadmin -d PDF
 if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
-  xdpyinfo >/dev/null 2>&1 || (Xvfb :99 -screen 0 1024x768x24 >/dev/null 2>&1 &)
+  xdpyinfo >/dev/null 2>&1 || (Xvfb :99 -screen 0 1024x768x24 -noreset >/dev/null 2>&1 &)
   for i in $(seq 50); do xdpyinfo >/dev/null 2>&1 && break; sleep 0.2; done
 fi
