@@ -59,6 +59,7 @@ Public Class CalculatorTests
         Using calc As Calculator = ShowCalculator()
             calc.Timer1.Stop()
             Run("xdotool", "windowfocus --sync " & calc.Handle.ToString())
+            ' A first tick, as the running program has had, so that the stand-in watches for presses.
             Tick(calc.Timer1)
             For Each keys As String In {"4", "shift+equal", "5", "Return", "shift+s", "BackSpace"}
                 Tap(calc, keys)
