@@ -27,9 +27,9 @@ Public Class BriteroMath
         End Try
     End Function
     ''' <summary>
-    ''' Reduces the string one operation at a time in this order: brackets, powers, all
-    ''' multiplications, all divisions, all additions, then subtractions. Each result is written
-    ''' back as text, so operators are always re-read from the updated string.
+    ''' Reduces the string one operation at a time in this order: brackets, powers,
+    ''' multiplications and divisions from left to right, all additions, then subtractions. Each
+    ''' result is written back as text, so operators are always re-read from the updated string.
     ''' </summary>
     Private Shared Function PEMDAS(ByVal input As String) As String
         input = NormalizeOperators(input)
@@ -44,7 +44,8 @@ Public Class BriteroMath
             input = NormalizeOperators(input)
         Loop
         Do While input.Contains("*")
-            input = Multiplication(input)
+            ' A division before the first "*" goes first, so "8/2*2" is 8.
+            If input.Contains("/") AndAlso input.IndexOf("/") < input.IndexOf("*") Then input = Division(input) Else input = Multiplication(input)
             input = NormalizeOperators(input)
         Loop
         Do While input.Contains("/")
@@ -236,9 +237,8 @@ Public Class BriteroMath
             Number1 = rawinput.Substring(A, Operator_ - A)
             Number2 = rawinput.Substring(Operator_ + 1, AB - Operator_ - 1)
             Dim OriginalString As String = input.Substring(A, AB - A)
-            ' Replace acts on every copy of the matched text, so "2^2+2^2" becomes "4+4" in one
-            ' pass.
-            input = input.Replace(OriginalString, Exponent(CDbl(Number1), CDbl(Number2)))
+            ' Only this power is rewritten, in place; the "2^2" inside "12^2" is not.
+            input = input.Remove(A, OriginalString.Length).Insert(A, Exponent(CDbl(Number1), CDbl(Number2)))
         End If
         Return input
     End Function
@@ -270,7 +270,7 @@ Public Class BriteroMath
             Number1 = rawinput.Substring(A, Operator_ - A)
             Number2 = rawinput.Substring(Operator_ + 1, AB - Operator_ - 1)
             Dim OriginalString As String = input.Substring(A, AB - A)
-            input = input.Replace(OriginalString, Multiply(CDbl(Number1), CDbl(Number2)))
+            input = input.Remove(A, OriginalString.Length).Insert(A, Multiply(CDbl(Number1), CDbl(Number2)))
         End If
         Return input
     End Function
@@ -299,7 +299,7 @@ Public Class BriteroMath
             Number1 = rawinput.Substring(A, Operator_ - A)
             Number2 = rawinput.Substring(Operator_ + 1, AB - Operator_ - 1)
             Dim OriginalString As String = input.Substring(A, AB - A)
-            input = input.Replace(OriginalString, Divide(CDbl(Number1), CDbl(Number2)))
+            input = input.Remove(A, OriginalString.Length).Insert(A, Divide(CDbl(Number1), CDbl(Number2)))
         End If
         Return input
     End Function
@@ -333,7 +333,7 @@ Public Class BriteroMath
             ' The left operand takes the "-" of a subtraction before it, so a sum that is not
             ' negative keeps a "+" to stay apart from the digit there: "1-2+3" becomes "1+1".
             If Not Answer.StartsWith("-") Then Answer = "+" & Answer
-            input = input.Replace(OriginalString, Answer)
+            input = input.Remove(A, OriginalString.Length).Insert(A, Answer)
         End If
         Return input
     End Function
@@ -368,7 +368,7 @@ Public Class BriteroMath
             Number1 = rawinput.Substring(A, Operator_ - A)
             Number2 = rawinput.Substring(Operator_ + 1, AB - Operator_ - 1)
             Dim OriginalString As String = input.Substring(A, AB - A)
-            input = input.Replace(OriginalString, Subtract(CDbl(Number1), CDbl(Number2)))
+            input = input.Remove(A, OriginalString.Length).Insert(A, Subtract(CDbl(Number1), CDbl(Number2)))
         End If
         Return input
     End Function
@@ -403,6 +403,9 @@ Public Class BriteroMath
         Return Answer
     End Function
     Private Shared Function NormalizeOperators(ByVal input As String) As String
+        ' A result written with an exponent, such as 1E-05 from 1/100000, is written out in digits
+        ' before it is read again, so its "-" or "+" is not taken for an operator.
+        input = System.Text.RegularExpressions.Regex.Replace(input, "[0-9.]+E[-+][0-9]+", Function(m) CDbl(m.Value).ToString("0." & New String("#"c, 340)))
         ' Treats a function or bracket that directly follows ")" as multiplication, so ")(" and
         ' ")sin" get an explicit "*".
         input = input.Replace(")sin", ")*sin")

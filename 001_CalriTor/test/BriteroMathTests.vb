@@ -31,6 +31,22 @@ Public Class BriteroMathTests
         Assert.Equal(-1.0, BriteroMath.Evaluate("3-2^2"))
         Assert.Equal(8.0, BriteroMath.Evaluate("2^2+2^2"))
         Assert.Equal(2.0, BriteroMath.Evaluate("4^0.5"))
+        Assert.Equal(8.0, BriteroMath.Evaluate("8/2*2"))
+    End Sub
+
+    <Fact>
+    Public Sub EachStepRewritesOnlyItsOwnOperands()
+        Assert.Equal(148.0, BriteroMath.Evaluate("2^2+12^2"))
+        Assert.Equal(42.0, BriteroMath.Evaluate("2*3+12*3"))
+        Assert.Equal(13.0, BriteroMath.Evaluate("8/2+18/2"))
+        Assert.Equal(16.0, BriteroMath.Evaluate("1+2+11+2"))
+        Assert.Equal(-12.0, BriteroMath.Evaluate("2-1-12-1"))
+    End Sub
+
+    <Fact>
+    Public Sub ResultsWithAnExponentAreReadOn()
+        Assert.Equal(1.00001, BriteroMath.Evaluate("1/100000+1"), 10)
+        Assert.Equal(1.0E+16, BriteroMath.Evaluate("10^16+1"))
     End Sub
 
     <Fact>
