@@ -16,7 +16,7 @@ Public Class Calculator
  ''' Delete and Equals all depend on this, so any path that changes one must change the other.
  ''' </summary>
  Private linechars As Integer = 0 'variable to store the number of characters written already on the textbox
- Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As Long) As Integer
+ Private Declare Function GetAsyncKeyState Lib "user32" (ByVal vKey As Integer) As Integer
  'Declare the function that returns the handle to the window that has the current focus.
  Declare Function GetForegroundWindow Lib "user32" () As System.IntPtr
 
@@ -69,6 +69,7 @@ Public Class Calculator
    Dim bmp As Bitmap = My.Resources.myBackground
    bmp.MakeTransparent(bmp.GetPixel(1, 1))
    e.Graphics.DrawImage(bmp, 0, 0)
+   bmp.Dispose()
   End If
  End Sub
 
@@ -427,7 +428,7 @@ Public Class Calculator
     ' Delete works only after the protected prefix. The index into Display is shifted by
     ' linechars. Example: after "1+2" is answered, the text is "1+2=" CRLF "3" CRLF, 9 characters,
     ' so linechars is 9. Typing "45" and deleting at caret 9 removes Display index 0, the "4".
-    If (((txtDisplay.SelectionStart > linechars))) And Not (Len(txtDisplay.Text) = 0) Then 'if the textbox is empty don't remove any characters
+    If (((txtDisplay.SelectionStart >= linechars))) And Not (Len(txtDisplay.Text) = 0) Then 'if the textbox is empty don't remove any characters
      Dim startingPositionNow As Integer
      startingPositionNow = txtDisplay.SelectionStart 'get the current selection position
      ' A caret at the very end has no character after it, so nothing is removed. The caret is
@@ -1191,7 +1192,11 @@ Public Class Calculator
    Dim g As Graphics
    g = e.Graphics
    ' The graph is drawn at twice its size, just below the expression list, which starts at y = 20.
-   g.DrawImage(EnlargeImage(GraphViewer1.GetFormImage, 2), printleft, StringSize.Height + 20)
+   Dim formImage As Bitmap = GraphViewer1.GetFormImage
+   Dim bigImage As Image = EnlargeImage(formImage, 2)
+   g.DrawImage(bigImage, printleft, StringSize.Height + 20)
+   bigImage.Dispose()
+   formImage.Dispose()
 
    e.HasMorePages = False
   End If
@@ -1218,6 +1223,7 @@ Public Class Calculator
    imgSmall = New Bitmap(img, Convert.ToInt64(imgSmall.Width * zoom), Convert.ToInt64(imgSmall.Height * zoom))
    Dim g As Graphics = Graphics.FromImage(imgSmall)
    g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBilinear
+   g.Dispose()
 
   Catch ex As Exception
   End Try

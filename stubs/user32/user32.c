@@ -87,7 +87,7 @@ static int keysyms_for(long vKey, KeySym *syms)
  * For a key with that virtual-key code: 0x8000 while it is held down, and 1 if it was pressed since
  * the previous call for that code. A press that no call read within 300 ms is forgotten.
  */
-int GetAsyncKeyState(long vKey)
+int GetAsyncKeyState(int vKey)
 {
     Display *dpy = open_display();
     KeySym syms[2];
