@@ -94,8 +94,8 @@ Public Class BriteroMath
             ' A function name needs three characters before the bracket, so at least three must
             ' precede it.
             If StartParentheses > 2 Then
-                Dim OriginalString As String = input.Substring(StartParentheses - 3, 3)
-                Select Case OriginalString
+                Dim FunctionName As String = input.Substring(StartParentheses - 3, 3)
+                Select Case FunctionName
                     Case "sin"
                         ' The span is widened to include the name, so "sin(x)" is replaced as a
                         ' whole by its value.
@@ -109,7 +109,7 @@ Public Class BriteroMath
                         CleanInput = Tangent(CleanInput)
                     Case "log"
                         RawInput = input.Substring(StartParentheses - 3, EndParentheses - (StartParentheses - 3) + 1)
-                        CleanInput = Logorithm(CleanInput)
+                        CleanInput = Logarithm(CleanInput)
                 End Select
                 If IsNumeric(CleanInput) Then
                     input = input.Replace(RawInput, CleanInput)
@@ -131,7 +131,7 @@ Public Class BriteroMath
     ''' <summary>
     ''' Uses the absolute value, so log(-e) gives 1.
     ''' </summary>
-    Private Shared Function Logorithm(ByVal input As String) As String
+    Private Shared Function Logarithm(ByVal input As String) As String
         If IsNumeric(input) Then
             input = Math.Log(Math.Abs(CDbl(input))).ToString
         Else
@@ -139,7 +139,7 @@ Public Class BriteroMath
         End If
         Return input
     End Function
-    Private Shared Function LogorithmBase10(ByVal input As String) As String
+    Private Shared Function LogarithmBase10(ByVal input As String) As String
         If IsNumeric(input) Then
             input = Math.Log10(CDbl(input)).ToString
         Else
@@ -208,167 +208,157 @@ Public Class BriteroMath
         Return input
     End Function
     Private Shared Function Exponents(ByVal input As String) As String
-        Dim rawinput As String = input
-        Dim A As Integer = 0
-        Dim AB As Integer = input.Length
+        Dim StartIndex As Integer = 0
+        Dim EndIndex As Integer = input.Length
         Dim Operator_ As Integer = -1
         Dim Number1 As String = ""
         Dim Number2 As String = ""
-        If rawinput.Length <> 0 Then
-            Operator_ = rawinput.IndexOf("^")
+        If input.Length <> 0 Then
+            Operator_ = input.IndexOf("^")
             ' The left operand runs back to the first character that is neither a digit nor ".",
             ' and takes a "-" that opens the expression or follows an operator as its sign. The right
             ' operand may begin with one "-" directly after the operator. In "2*3^2" the operands are
             ' "3" and "2", and the string becomes "2*9"; "-2^2" becomes "4".
-            For i As Integer = rawinput.IndexOf("^") - 1 To 0 Step -1
-                If Not IsNumeric(rawinput.Chars(i)) AndAlso rawinput.Chars(i) <> "." Then
-                    A = i + 1
-                    If rawinput.Chars(i) = "-" AndAlso (i = 0 OrElse Not IsNumeric(rawinput.Chars(i - 1))) Then A = i
+            For i As Integer = Operator_ - 1 To 0 Step -1
+                If Not IsNumeric(input.Chars(i)) AndAlso input.Chars(i) <> "." Then
+                    StartIndex = i + 1
+                    If input.Chars(i) = "-" AndAlso (i = 0 OrElse Not IsNumeric(input.Chars(i - 1))) Then StartIndex = i
                     Exit For
                 End If
             Next
-            For j As Integer = rawinput.IndexOf("^") + 1 To rawinput.Length - 1
-                If Not IsNumeric(rawinput.Chars(j)) AndAlso rawinput.Chars(j) <> "." AndAlso Not (j = Operator_ + 1 And rawinput.Chars(j) = "-") Then
-                    AB = j
+            For j As Integer = Operator_ + 1 To input.Length - 1
+                If Not IsNumeric(input.Chars(j)) AndAlso input.Chars(j) <> "." AndAlso Not (j = Operator_ + 1 And input.Chars(j) = "-") Then
+                    EndIndex = j
                     Exit For
                 End If
             Next
-            If A = -1 Then A = 0
-            Number1 = rawinput.Substring(A, Operator_ - A)
-            Number2 = rawinput.Substring(Operator_ + 1, AB - Operator_ - 1)
-            Dim OriginalString As String = input.Substring(A, AB - A)
+            If StartIndex = -1 Then StartIndex = 0
+            Number1 = input.Substring(StartIndex, Operator_ - StartIndex)
+            Number2 = input.Substring(Operator_ + 1, EndIndex - Operator_ - 1)
             ' Only this power is rewritten, in place; the "2^2" inside "12^2" is not.
-            input = input.Remove(A, OriginalString.Length).Insert(A, Exponent(CDbl(Number1), CDbl(Number2)))
+            input = input.Remove(StartIndex, EndIndex - StartIndex).Insert(StartIndex, Exponent(CDbl(Number1), CDbl(Number2)))
         End If
         Return input
     End Function
     Private Shared Function Multiplication(ByVal input As String) As String
-        Dim rawinput As String = input
-        Dim A As Integer = 0
-        Dim AB As Integer = input.Length
+        Dim StartIndex As Integer = 0
+        Dim EndIndex As Integer = input.Length
         Dim Operator_ As Integer = -1
         Dim Number1 As String = ""
         Dim Number2 As String = ""
-        If rawinput.Length <> 0 Then
-            Operator_ = rawinput.IndexOf("*")
-            For i As Integer = rawinput.IndexOf("*") - 1 To 0 Step -1
+        If input.Length <> 0 Then
+            Operator_ = input.IndexOf("*")
+            For i As Integer = Operator_ - 1 To 0 Step -1
                 ' A "-" that opens the expression or follows an operator is the sign of the left
                 ' operand, so in "-2*3" it is "-2"; after a digit it is a subtraction.
-                If Not IsNumeric(rawinput.Chars(i)) AndAlso rawinput.Chars(i) <> "." Then
-                    A = i + 1
-                    If rawinput.Chars(i) = "-" AndAlso (i = 0 OrElse Not IsNumeric(rawinput.Chars(i - 1))) Then A = i
+                If Not IsNumeric(input.Chars(i)) AndAlso input.Chars(i) <> "." Then
+                    StartIndex = i + 1
+                    If input.Chars(i) = "-" AndAlso (i = 0 OrElse Not IsNumeric(input.Chars(i - 1))) Then StartIndex = i
                     Exit For
                 End If
             Next
-            For j As Integer = rawinput.IndexOf("*") + 1 To rawinput.Length - 1
-                If Not IsNumeric(rawinput.Chars(j)) AndAlso rawinput.Chars(j) <> "." AndAlso Not (j = Operator_ + 1 And rawinput.Chars(j) = "-") Then
-                    AB = j
+            For j As Integer = Operator_ + 1 To input.Length - 1
+                If Not IsNumeric(input.Chars(j)) AndAlso input.Chars(j) <> "." AndAlso Not (j = Operator_ + 1 And input.Chars(j) = "-") Then
+                    EndIndex = j
                     Exit For
                 End If
             Next
-            If A = -1 Then A = 0
-            Number1 = rawinput.Substring(A, Operator_ - A)
-            Number2 = rawinput.Substring(Operator_ + 1, AB - Operator_ - 1)
-            Dim OriginalString As String = input.Substring(A, AB - A)
-            input = input.Remove(A, OriginalString.Length).Insert(A, Multiply(CDbl(Number1), CDbl(Number2)))
+            If StartIndex = -1 Then StartIndex = 0
+            Number1 = input.Substring(StartIndex, Operator_ - StartIndex)
+            Number2 = input.Substring(Operator_ + 1, EndIndex - Operator_ - 1)
+            input = input.Remove(StartIndex, EndIndex - StartIndex).Insert(StartIndex, Multiply(CDbl(Number1), CDbl(Number2)))
         End If
         Return input
     End Function
     Private Shared Function Division(ByVal input As String) As String
-        Dim rawinput As String = input
-        Dim A As Integer = 0
-        Dim AB As Integer = input.Length
+        Dim StartIndex As Integer = 0
+        Dim EndIndex As Integer = input.Length
         Dim Operator_ As Integer = -1
         Dim Number1 As String = ""
         Dim Number2 As String = ""
-        If rawinput.Length <> 0 Then
-            Operator_ = rawinput.IndexOf("/")
-            For i As Integer = rawinput.IndexOf("/") - 1 To 0 Step -1
-                If Not IsNumeric(rawinput.Chars(i)) AndAlso rawinput.Chars(i) <> "." Then
-                    A = i + 1
+        If input.Length <> 0 Then
+            Operator_ = input.IndexOf("/")
+            For i As Integer = Operator_ - 1 To 0 Step -1
+                If Not IsNumeric(input.Chars(i)) AndAlso input.Chars(i) <> "." Then
+                    StartIndex = i + 1
                     Exit For
                 End If
             Next
-            For j As Integer = rawinput.IndexOf("/") + 1 To rawinput.Length - 1
-                If Not IsNumeric(rawinput.Chars(j)) AndAlso rawinput.Chars(j) <> "." AndAlso Not (j = Operator_ + 1 And rawinput.Chars(j) = "-") Then
-                    AB = j
+            For j As Integer = Operator_ + 1 To input.Length - 1
+                If Not IsNumeric(input.Chars(j)) AndAlso input.Chars(j) <> "." AndAlso Not (j = Operator_ + 1 And input.Chars(j) = "-") Then
+                    EndIndex = j
                     Exit For
                 End If
             Next
-            If A = -1 Then A = 0
-            Number1 = rawinput.Substring(A, Operator_ - A)
-            Number2 = rawinput.Substring(Operator_ + 1, AB - Operator_ - 1)
-            Dim OriginalString As String = input.Substring(A, AB - A)
-            input = input.Remove(A, OriginalString.Length).Insert(A, Divide(CDbl(Number1), CDbl(Number2)))
+            If StartIndex = -1 Then StartIndex = 0
+            Number1 = input.Substring(StartIndex, Operator_ - StartIndex)
+            Number2 = input.Substring(Operator_ + 1, EndIndex - Operator_ - 1)
+            input = input.Remove(StartIndex, EndIndex - StartIndex).Insert(StartIndex, Divide(CDbl(Number1), CDbl(Number2)))
         End If
         Return input
     End Function
     Private Shared Function Addition(ByVal input As String) As String
-        Dim rawinput As String = input
-        Dim A As Integer = 0
-        Dim AB As Integer = input.Length
+        Dim StartIndex As Integer = 0
+        Dim EndIndex As Integer = input.Length
         Dim Operator_ As Integer = -1
         Dim Number1 As String = ""
         Dim Number2 As String = ""
-        If rawinput.Length <> 0 Then
-            Operator_ = rawinput.IndexOf("+")
-            For i As Integer = rawinput.IndexOf("+") - 1 To 0 Step -1
-                If Not IsNumeric(rawinput.Chars(i)) AndAlso rawinput.Chars(i) <> "." Then
-                    A = i + 1
-                    If rawinput.Chars(i) = "-" Then A = i
+        If input.Length <> 0 Then
+            Operator_ = input.IndexOf("+")
+            For i As Integer = Operator_ - 1 To 0 Step -1
+                If Not IsNumeric(input.Chars(i)) AndAlso input.Chars(i) <> "." Then
+                    StartIndex = i + 1
+                    If input.Chars(i) = "-" Then StartIndex = i
                     Exit For
                 End If
             Next
-            For j As Integer = rawinput.IndexOf("+") + 1 To rawinput.Length - 1
-                If Not IsNumeric(rawinput.Chars(j)) AndAlso rawinput.Chars(j) <> "." AndAlso Not (j = Operator_ + 1 And rawinput.Chars(j) = "-") Then
-                    AB = j
+            For j As Integer = Operator_ + 1 To input.Length - 1
+                If Not IsNumeric(input.Chars(j)) AndAlso input.Chars(j) <> "." AndAlso Not (j = Operator_ + 1 And input.Chars(j) = "-") Then
+                    EndIndex = j
                     Exit For
                 End If
             Next
-            If A = -1 Then A = 0
-            Number1 = rawinput.Substring(A, Operator_ - A)
-            Number2 = rawinput.Substring(Operator_ + 1, AB - Operator_ - 1)
-            Dim OriginalString As String = input.Substring(A, AB - A)
+            If StartIndex = -1 Then StartIndex = 0
+            Number1 = input.Substring(StartIndex, Operator_ - StartIndex)
+            Number2 = input.Substring(Operator_ + 1, EndIndex - Operator_ - 1)
             Dim Answer As String = Add(CDbl(Number1), CDbl(Number2))
             ' The left operand takes the "-" of a subtraction before it, so a sum that is not
             ' negative keeps a "+" to stay apart from the digit there: "1-2+3" becomes "1+1".
             If Not Answer.StartsWith("-") Then Answer = "+" & Answer
-            input = input.Remove(A, OriginalString.Length).Insert(A, Answer)
+            input = input.Remove(StartIndex, EndIndex - StartIndex).Insert(StartIndex, Answer)
         End If
         Return input
     End Function
     Private Shared Function Subtraction(ByVal input As String) As String
-        Dim rawinput As String = input
-        Dim A As Integer = 0
-        Dim AB As Integer = input.Length
+        Dim StartIndex As Integer = 0
+        Dim EndIndex As Integer = input.Length
         Dim Operator_ As Integer = -1
         Dim Number1 As String = ""
         Dim Number2 As String = ""
-        If rawinput.Length <> 0 Then
+        If input.Length <> 0 Then
             ' A leading "-" is the sign of the first number, not the operator. For "-5-3" the
             ' operator is at index 2 and the result is "-8".
             If input.StartsWith("-") Then
-                Operator_ = rawinput.IndexOf("-", 1)
+                Operator_ = input.IndexOf("-", 1)
             Else
-                Operator_ = rawinput.IndexOf("-")
+                Operator_ = input.IndexOf("-")
             End If
             For i As Integer = Operator_ - 1 To 0 Step -1
-                If Not IsNumeric(rawinput.Chars(i)) AndAlso Not rawinput.Chars(i) = "." And Not rawinput.Chars(i) = "-" Then
-                    A = i + 1
+                If Not IsNumeric(input.Chars(i)) AndAlso Not input.Chars(i) = "." And Not input.Chars(i) = "-" Then
+                    StartIndex = i + 1
                     Exit For
                 End If
             Next
-            For j As Integer = Operator_ + 1 To rawinput.Length - 1
-                If Not IsNumeric(rawinput.Chars(j)) AndAlso rawinput.Chars(j) <> "." AndAlso Not (j = Operator_ + 1 And rawinput.Chars(j) = "-") Then
-                    AB = j
+            For j As Integer = Operator_ + 1 To input.Length - 1
+                If Not IsNumeric(input.Chars(j)) AndAlso input.Chars(j) <> "." AndAlso Not (j = Operator_ + 1 And input.Chars(j) = "-") Then
+                    EndIndex = j
                     Exit For
                 End If
             Next
-            If A = -1 Then A = 0
-            Number1 = rawinput.Substring(A, Operator_ - A)
-            Number2 = rawinput.Substring(Operator_ + 1, AB - Operator_ - 1)
-            Dim OriginalString As String = input.Substring(A, AB - A)
-            input = input.Remove(A, OriginalString.Length).Insert(A, Subtract(CDbl(Number1), CDbl(Number2)))
+            If StartIndex = -1 Then StartIndex = 0
+            Number1 = input.Substring(StartIndex, Operator_ - StartIndex)
+            Number2 = input.Substring(Operator_ + 1, EndIndex - Operator_ - 1)
+            input = input.Remove(StartIndex, EndIndex - StartIndex).Insert(StartIndex, Subtract(CDbl(Number1), CDbl(Number2)))
         End If
         Return input
     End Function
@@ -376,31 +366,21 @@ Public Class BriteroMath
     ''' Math.Pow handles fractional and negative exponents. For example, 4^0.5 gives 2.
     ''' </summary>
     Private Shared Function Exponent(ByVal a As Double, ByVal b As Double) As String
-        Dim Answer As String = ""
-        Answer = Math.Pow(a, b).ToString
-        Return Answer
+        Return Math.Pow(a, b).ToString
     End Function
     Private Shared Function Multiply(ByVal a As Double, ByVal b As Double) As String
-        Dim Answer As String = ""
-        Answer = (a * b).ToString
-        Return Answer
+        Return (a * b).ToString
     End Function
     Private Shared Function Divide(ByVal a As Double, ByVal b As Double) As String
-        Dim Answer As String = ""
         ' Division by zero gives an infinity rather than an exception, and the text of that value
         ' is passed on to the next step.
-        Answer = (a / b).ToString
-        Return Answer
+        Return (a / b).ToString
     End Function
     Private Shared Function Add(ByVal a As Double, ByVal b As Double) As String
-        Dim Answer As String = ""
-        Answer = (a + b).ToString
-        Return Answer
+        Return (a + b).ToString
     End Function
     Private Shared Function Subtract(ByVal a As Double, ByVal b As Double) As String
-        Dim Answer As String = ""
-        Answer = (a - b).ToString
-        Return Answer
+        Return (a - b).ToString
     End Function
     Private Shared Function NormalizeOperators(ByVal input As String) As String
         ' A result written with an exponent, such as 1E-05 from 1/100000, is written out in digits
@@ -425,12 +405,10 @@ Public Class BriteroMath
         Return input
     End Function
     Private Shared Function ConvertRadianstoDegrees(ByVal radians As String) As String
-        Dim degrees As String = CStr(CDbl(radians) * (180 / Math.PI))
-        Return degrees
+        Return CStr(CDbl(radians) * (180 / Math.PI))
     End Function
     Private Shared Function ConvertDegreestoRadians(ByVal degrees As String) As String
         ' Multiplies by pi/180, so 180 becomes pi.
-        Dim radians As String = CStr(CDbl(degrees) * (Math.PI / 180))
-        Return radians
+        Return CStr(CDbl(degrees) * (Math.PI / 180))
     End Function
 End Class
