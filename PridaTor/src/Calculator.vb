@@ -8,7 +8,7 @@ Public Class Calculator
  ''' </summary>
  Private Const HT_CAPTION As Int32 = 2
  Private Const WM_NCLBUTTONDOWN As Int32 = 161
- Private Const PI As Double = 3.1415926535897931
+ Private Const PI As Double = Math.PI
  Private Display As String = "" 'String containing the input
  Private PrevAns As String = "" 'previous answer
  ''' <summary>
@@ -815,7 +815,6 @@ Public Class Calculator
 
 
  Private Sub txtXEntry_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtXEntry.TextChanged
-  Dim tempAnswer As String
   Dim selectedExpressionIndex As Integer
   Dim expression As String
   ' Combo items "1" to "13" map to Yx1 indexes 0 to 12. Each "x" is replaced by the typed text;
@@ -826,8 +825,7 @@ Public Class Calculator
    expression = expression.Replace("y=", "")
    If expression <> "" Then
     expression = expression.Replace("x", txtXEntry.Text)
-    tempAnswer = Evaluate(expression, rdoRadians.Checked)
-    Me.txtYEntry.Text = tempAnswer
+    Me.txtYEntry.Text = Evaluate(expression, rdoRadians.Checked)
    End If
   End If
  End Sub
@@ -859,7 +857,7 @@ Public Class Calculator
    '=============================================================
    ' This part is for  the checkbuttonstates.
    '=============================================================
-   shiftdown = GetAsyncKeyState(&H10)
+   shiftdown = GetAsyncKeyState(Keys.ShiftKey)
    For z = 1 To 255
     If GetAsyncKeyState(z) Then
      strKey = Chr(z)
@@ -964,7 +962,7 @@ Public Class Calculator
          FocusToDisplay()
         End If
        End If
-      Case Chr(190) 'the period key
+      Case Chr(Keys.OemPeriod) 'the period key
        If shiftdown = 0 Then
         If txtDisplay.Visible = True Then
          Display = Display + "."
@@ -972,7 +970,7 @@ Public Class Calculator
          FocusToDisplay()
         End If
        End If
-      Case Chr(189) 'the minus key
+      Case Chr(Keys.OemMinus) 'the minus key
        If shiftdown = 0 Then
         If txtDisplay.Visible = True Then
          Display = Display + "-"
@@ -980,9 +978,9 @@ Public Class Calculator
          FocusToDisplay()
         End If
        End If
-      ' Unshifted = evaluates like the Equals button, and Shift+= types a plus. Enter (Chr(13))
-      ' also evaluates.
-      Case Chr(187) 'the equals/plus key
+      ' Unshifted = evaluates like the Equals button, and Shift+= types a plus. Enter also
+      ' evaluates.
+      Case Chr(Keys.Oemplus) 'the equals/plus key
        If shiftdown = 0 Then
         If txtDisplay.Visible = True Then
          PrevAns = Evaluate(Display, rdoRadians.Checked) 'calculate the display String
@@ -1010,7 +1008,7 @@ Public Class Calculator
         txtDisplay.Text = txtDisplay.Text & "-" 'display an output for the clicked minus button
         FocusToDisplay()
        End If
-      Case Chr(191) 'the slash key
+      Case Chr(Keys.OemQuestion) 'the slash key
        If shiftdown = 0 Then
         If txtDisplay.Visible = True Then
          Display = Display + "/"
@@ -1066,8 +1064,8 @@ Public Class Calculator
          FocusToDisplay()
         End If
        End If
-      ' Chr(8) is the Backspace key, with the same prefix rule as cmdBackspace_Click.
-      Case Chr(8)
+      ' The Backspace key, with the same prefix rule as cmdBackspace_Click.
+      Case Chr(Keys.Back)
        If txtDisplay.Visible = True Then
         If (Len(txtDisplay.Text) <> linechars) And Not (Len(txtDisplay.Text) = 0) Then 'if the textbox is empty don't remove any characters
          txtDisplay.Text = txtDisplay.Text.Remove(Len(txtDisplay.Text) - 1, 1)
@@ -1075,7 +1073,7 @@ Public Class Calculator
          FocusToDisplay()
         End If
        End If
-      Case Chr(13)
+      Case Chr(Keys.Enter)
        If txtDisplay.Visible = True Then
         PrevAns = Evaluate(Display, rdoRadians.Checked) 'calculate the display String
         txtDisplay.Text = txtDisplay.Text + "=" + vbCrLf + PrevAns + vbCrLf 'display the answer
@@ -1114,11 +1112,11 @@ Public Class Calculator
  Private Function IsApplicationActive() As Boolean
   Dim intCount As Integer
   Dim frmWinForm As System.Windows.Forms.Form
-  Dim pKey As System.IntPtr
-  pKey = GetForegroundWindow()
+  Dim foregroundWindow As System.IntPtr
+  foregroundWindow = GetForegroundWindow()
   For intCount = 0 To Windows.Forms.Application.OpenForms.Count - 1
    frmWinForm = Windows.Forms.Application.OpenForms.Item(intCount)
-   If frmWinForm.Handle = pKey Then
+   If frmWinForm.Handle = foregroundWindow Then
     Return True
    End If
   Next
@@ -1189,12 +1187,10 @@ Public Class Calculator
    Dim StringSize = e.Graphics.MeasureString(Me.GetGraphExpressions, textit, New SizeF(printwidth, printhight), StrFmt)
    e.Graphics.DrawString(Me.GetGraphExpressions, textit, Brushes.Black, printleft, 20, StrFmt)
 
-   Dim g As Graphics
-   g = e.Graphics
    ' The graph is drawn at twice its size, just below the expression list, which starts at y = 20.
    Dim formImage As Bitmap = GraphViewer1.GetFormImage
    Dim bigImage As Image = EnlargeImage(formImage, 2)
-   g.DrawImage(bigImage, printleft, StringSize.Height + 20)
+   e.Graphics.DrawImage(bigImage, printleft, StringSize.Height + 20)
    bigImage.Dispose()
    formImage.Dispose()
 
@@ -1220,7 +1216,7 @@ Public Class Calculator
   Dim imgSmall As Bitmap
   imgSmall = DirectCast(img, Bitmap)
   Try
-   imgSmall = New Bitmap(img, Convert.ToInt64(imgSmall.Width * zoom), Convert.ToInt64(imgSmall.Height * zoom))
+   imgSmall = New Bitmap(img, imgSmall.Width * zoom, imgSmall.Height * zoom)
    Dim g As Graphics = Graphics.FromImage(imgSmall)
    g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBilinear
    g.Dispose()
@@ -1252,7 +1248,6 @@ Public Class Calculator
  ''' expression changes.
  ''' </summary>
  Private Sub cmbExpression_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbExpression.SelectedIndexChanged
-  Dim tempAnswer As String
   Dim selectedExpressionIndex As Integer
   Dim expression As String
   If IsNumeric(txtXEntry.Text) And Me.cmbExpression.SelectedItem <> "" Then
@@ -1261,8 +1256,7 @@ Public Class Calculator
    expression = expression.Replace("y=", "")
    If expression <> "" Then
     expression = expression.Replace("x", txtXEntry.Text)
-    tempAnswer = Evaluate(expression, rdoRadians.Checked)
-    Me.txtYEntry.Text = tempAnswer
+    Me.txtYEntry.Text = Evaluate(expression, rdoRadians.Checked)
    End If
   End If
  End Sub
